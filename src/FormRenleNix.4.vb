@@ -552,12 +552,12 @@ Partial Public Class FormRenleNix
         If _ForeColor = Color.White AndAlso Not _ButtonType = 0 Then
             ' Fixed grid positions: (5,1) and (5,8) must hold the Windows keys and (5,9) the Apps
             ' key.
-            _Buttons(5, 1).Image = My.Resources.Uabrand_White
-            _Buttons(5, 8).Image = My.Resources.Uabrand_White
+            _Buttons(5, 1).Image = My.Resources.Lanvonor_White
+            _Buttons(5, 8).Image = My.Resources.Lanvonor_White
             _Buttons(5, 9).Image = My.Resources.Apps_White
         Else
-            _Buttons(5, 1).Image = My.Resources.Uabrand
-            _Buttons(5, 8).Image = My.Resources.Uabrand
+            _Buttons(5, 1).Image = My.Resources.Lanvonor
+            _Buttons(5, 8).Image = My.Resources.Lanvonor
             _Buttons(5, 9).Image = My.Resources.Apps
         End If
 

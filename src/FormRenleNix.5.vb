@@ -39,7 +39,7 @@ Partial Public Class FormRenleNix
         ButtonNormal
         ButtonImage
         ButtonFlat
-        ButtonOriginal
+        ButtonOriginal = 4
 
         ButtonRegiButton
         ButtonAquaRectangle
@@ -49,16 +49,16 @@ Partial Public Class FormRenleNix
 
     ''' <summary>
     ''' The directory is computed once and cached in the Static variable, and the result always ends
-    ''' with a backslash so a file name can be appended directly.
+    ''' with the directory separator so a file name can be appended directly.
     ''' </summary>
     Private Function GetAppPath() As String
-        '最後が\で終わっている
+        '最後がディレクトリ区切り文字で終わっている
         Static AppPath As String = ""
         If AppPath = "" Then
             With My.Application.Info
                 AppPath = .DirectoryPath
-                If Not (AppPath.EndsWith("\")) Then
-                    AppPath += "\"
+                If Not (AppPath.EndsWith(IO.Path.DirectorySeparatorChar)) Then
+                    AppPath += IO.Path.DirectorySeparatorChar
                 End If
             End With
         End If

@@ -59,7 +59,7 @@ Public Class ToolStripMenuItemExRadioCheck
                     ' Unchecking a sibling re-enters this setter with False, which clears that
                     ' sibling's image; items of other types, and items with the same Name, are
                     ' left alone.
-                    For Each itm In MyBase.Parent.Items
+                    For Each itm In MyBase.Owner.Items
                         If TypeOf itm Is ToolStripMenuItemExRadioCheck AndAlso itm.name <> name Then
                             itm.Checked = False
                         End If
