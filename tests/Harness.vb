@@ -10,7 +10,7 @@ Public MustInherit Class FormTest
 
     Protected Shared ReadOnly IniPath As String = IO.Path.Combine(IO.Path.GetDirectoryName(GetType(FormRenleNix).Assembly.Location), "RenleNix.ini")
     Protected Shared ReadOnly KeyLog As String = IO.Path.Combine(IO.Path.GetTempPath(), "RenleNix-keys.log")
-    ''' <summary>The file that stubs/asound.conf makes the sound card.</summary>
+    ''' <summary>The file that stubs/asound.conf makes the sound card: playing a sound opens it.</summary>
     Protected Const SoundFile As String = "/tmp/RenleNix-sound.raw"
     Friend Form As FormRenleNix
 
@@ -33,14 +33,13 @@ Public MustInherit Class FormTest
         Return Form.Controls.OfType(Of TableLayoutPanel).SelectMany(Function(p) p.Controls.OfType(Of LabelExKeyboardButton)())
     End Function
 
+    ''' <summary>Calls a protected method, such as OnClick, as Windows Forms would.</summary>
     Friend Shared Sub Raise(target As Object, method As String, ParamArray args As Object())
-        Dim info As MethodInfo = Nothing
         Dim t As Type = target.GetType
-        Do While info Is Nothing
-            info = t.GetMethod(method, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public, Nothing, args.Select(Function(a) a.GetType).ToArray, Nothing)
+        Do While t.GetMethod(method, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.DeclaredOnly) Is Nothing
             t = t.BaseType
         Loop
-        info.Invoke(target, args)
+        t.GetMethod(method, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.DeclaredOnly).Invoke(target, args)
         Application.DoEvents()
     End Sub
 
@@ -59,9 +58,9 @@ Public MustInherit Class FormTest
         Return lines
     End Function
 
-    Friend Function Ini() As String
-        Return IO.File.ReadAllText(IniPath)
-    End Function
+    Friend Sub AssertIni(key As String, value As String)
+        Assert.Matches("(?m)^" & key & "=" & value & "$", IO.File.ReadAllText(IniPath))
+    End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
         If Form IsNot Nothing AndAlso Not Form.IsDisposed Then Form.Close()
