@@ -14,7 +14,7 @@ Public MustInherit Class FormTest
     Protected Const SoundFile As String = "/tmp/RenleNix-sound.raw"
     Friend Form As FormRenleNix
 
-    Friend Function Start(ini As String) As FormRenleNix
+    Friend Sub Start(ini As String)
         IO.File.WriteAllText(IniPath, ini)
         Environment.SetEnvironmentVariable("WIN32_STUB_LOG", KeyLog)
         Form = New FormRenleNix
@@ -22,8 +22,7 @@ Public MustInherit Class FormTest
         Form.Timer1.Enabled = False
         Application.DoEvents()
         IO.File.Delete(KeyLog)
-        Return Form
-    End Function
+    End Sub
 
     Friend Function Key(name As String) As LabelExKeyboardButton
         Return CType(Form.Controls.Find(name, True)(0), LabelExKeyboardButton)
@@ -35,11 +34,13 @@ Public MustInherit Class FormTest
 
     ''' <summary>Calls a protected method, such as OnClick, as Windows Forms would.</summary>
     Friend Shared Sub Raise(target As Object, method As String, ParamArray args As Object())
+        Dim info As MethodInfo = Nothing
         Dim t As Type = target.GetType
-        Do While t.GetMethod(method, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.DeclaredOnly) Is Nothing
+        Do While info Is Nothing
+            info = t.GetMethod(method, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.DeclaredOnly)
             t = t.BaseType
         Loop
-        t.GetMethod(method, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.DeclaredOnly).Invoke(target, args)
+        info.Invoke(target, args)
         Application.DoEvents()
     End Sub
 
