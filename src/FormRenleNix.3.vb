@@ -697,8 +697,8 @@ Partial Public Class FormRenleNix
 
         'メニューのウィドウス幅
         HoseiKubun = CInt(GetIniStr(Section, "WidthKubun", "0", ""))
-        ' Values outside 1 to 3 are stored back as 0, so the gScaleSize index below stays within 0
-        ' to 3.
+        ' Values outside 1 to 4 are stored back as 0, so the gScaleSize index below stays within 0
+        ' to 4.
         Select Case HoseiKubun
             Case 1
                 ToolStripMenuItemWidth_01.Checked = True
@@ -706,6 +706,8 @@ Partial Public Class FormRenleNix
                 ToolStripMenuItemWidth_02.Checked = True
             Case 3
                 ToolStripMenuItemWidth_03.Checked = True
+            Case 4
+                ToolStripMenuItemWidth_04.Checked = True
             Case Else
                 HoseiKubun = 0
                 ToolStripMenuItemWidth_00.Checked = True
@@ -715,7 +717,7 @@ Partial Public Class FormRenleNix
         'メニューのウィドウス高値
         HoseiKubun = CInt(GetIniStr(Section, "HeightKubun", "0", ""))
 
-        ' The same normalisation applies here, keeping the height index within 0 to 3.
+        ' The same normalisation applies here, keeping the height index within 0 to 4.
         Select Case HoseiKubun
             Case 1
                 ToolStripMenuItemHeight_01.Checked = True
@@ -723,6 +725,8 @@ Partial Public Class FormRenleNix
                 ToolStripMenuItemHeight_02.Checked = True
             Case 3
                 ToolStripMenuItemHeight_03.Checked = True
+            Case 4
+                ToolStripMenuItemHeight_04.Checked = True
             Case Else
                 HoseiKubun = 0
                 ToolStripMenuItemHeight_00.Checked = True

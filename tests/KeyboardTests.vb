@@ -13,7 +13,7 @@ Type=5
 Color=2
 [General]
 Title=False
-WidthKubun=1
+WidthKubun=4
 LED=3
 Left=40
 Top=50
@@ -29,9 +29,9 @@ Top=50
         Assert.True(Form.ToolStripMenuItemButtonColor_02.Checked)
         Assert.True(Form.ToolStripMenuItemLed_03.Checked)
         Assert.True(Form.ToolStripMenuItemTitleOff.Checked)
-        Assert.True(Form.ToolStripMenuItemWidth_01.Checked)
+        Assert.True(Form.ToolStripMenuItemWidth_04.Checked)
         Assert.Equal(FormBorderStyle.None, Form.FormBorderStyle)
-        Assert.Equal(CInt(910 * 1.206!), Form.Width)
+        Assert.Equal(CInt(910 * 1.823!), Form.Width)
         Assert.Equal(New Point(40, 50), Form.Location)
     End Sub
 
@@ -43,7 +43,7 @@ Color=50
 CustomBackColor=#zz
 [General]
 LED=7
-WidthKubun=4
+WidthKubun=5
 ")
         Assert.True(Form.ToolStripMenuItemButtonType_03.Checked)
         Assert.All(Keys, Sub(k) Assert.Equal(LabelExKeyboardButton.StyleEnum.StyleRoundRect2, k.Style))
