@@ -500,7 +500,7 @@ Partial Public Class FormRenleNix
                     Case 4, 7, 10
                         .Font = New System.Drawing.Font(_DefaultFontName, 14.0!, System.Drawing.FontStyle.Regular)
                     Case 1
-                        .Font = New Font("New Courier", 7, FontStyle.Regular)
+                        .Font = New Font("Courier New", 7, FontStyle.Regular)
                     Case 3, 5
                         .Font = New System.Drawing.Font(_DefaultFontName, 11.0!, System.Drawing.FontStyle.Regular)
                     Case 6

@@ -86,6 +86,7 @@ Partial Public Class FormRenleNix
                         My.Computer.Audio.Play(st, AudioPlayMode.WaitToComplete)
                     Catch ex As Exception
                     End Try
+                    st.Close()
                 End If
 
                 ' オートキーアップ(CapsLock,NumLock,ScrolLock 以外)
@@ -148,7 +149,9 @@ Partial Public Class FormRenleNix
             ' キーボード入力を有効にする
             Dim dwThreadID As Integer = GetWindowThreadProcessId(activehWnd, 0)
             ' Joins this thread's input to the foreground window's thread so key state and focus
-            ' are shared; this runs only when the foreground window changes.
+            ' are shared; this runs only when the foreground window changes, and the previous
+            ' target's thread is detached first.
+            If hWndTarget <> IntPtr.Zero Then AttachThreadInput(curThreadId, GetWindowThreadProcessId(hWndTarget, 0), False)
             AttachThreadInput(curThreadId, dwThreadID, True)
             hWndTarget = activehWnd
         End If
@@ -265,6 +268,8 @@ Partial Public Class FormRenleNix
             PutIniStr("General", "BackColor", "#" & Hex(cr.R).PadLeft(2, "0"c) & Hex(cr.G).PadLeft(2, "0"c) & Hex(cr.B).PadLeft(2, "0"c), "")
         End If
 
+        ' A picture loaded from a file is released too, which frees the file.
+        If Me.BackgroundImage IsNot Nothing AndAlso Me.BackgroundImage IsNot _Bitmap Then Me.BackgroundImage.Dispose()
         If _Bitmap IsNot Nothing Then
             _Bitmap.Dispose()
             _Bitmap = Nothing
@@ -296,7 +301,9 @@ Partial Public Class FormRenleNix
             ' 背景のカラーを塗る
             g2.SmoothingMode = System.Drawing.Drawing2D.SmoothingMode.AntiAlias
             g2.PixelOffsetMode = System.Drawing.Drawing2D.PixelOffsetMode.HighQuality
-            g2.FillRectangle(New SolidBrush(ToolStripSplitBackColor.PaintColor), Me.ClientRectangle)
+            Using br As New SolidBrush(ToolStripSplitBackColor.PaintColor)
+                g2.FillRectangle(br, Me.ClientRectangle)
+            End Using
             ' エッジ
             Dim rct As New Rectangle
             rct = Me.ClientRectangle
@@ -364,6 +371,7 @@ Partial Public Class FormRenleNix
                     g2.FillRegion(gb, re)
                 End Using
             End Using
+            g2.Dispose()
             Me.BackgroundImage = _Bitmap
         End If
     End Sub

@@ -165,6 +165,10 @@ Partial Public Class FormRenleNix
         Dim rectF As System.Drawing.RectangleF
         With Me
             .Visible = False
+            ' The non-client height is read before the border is taken off below; without a title
+            ' bar there is none.
+            Dim h As Integer = 0
+            If Me.ToolStripMenuItemTitleOn.Checked Then h = .Height - .ClientRectangle.Height
             .FormBorderStyle = FormBorderStyle.None
             ' Sizes are always computed from the stored original bounds, so switching scales
             ' repeatedly never compounds.
@@ -172,7 +176,6 @@ Partial Public Class FormRenleNix
             Dim w As Integer = CInt(rectForm.Width * gScaleX)
             ' Only the client part of the height is scaled. The non-client part keeps its size: a
             ' stored height of 300 with 30 non-client at 1.206 gives 270 * 1.206 + 30 ≈ 356.
-            Dim h As Integer = .Height - .ClientRectangle.Height
             h = CInt((rectForm.Height - h) * gScaleY + h)
             Me.SetBounds(Me.Left, Me.Top, w, h)
             If Me.ToolStripMenuItemTitleOn.Checked Then
@@ -199,6 +202,7 @@ Partial Public Class FormRenleNix
         Next
         ' A new bitmap is made at the new box size each time, and the lock labels are drawn onto
         ' it. Their left edges are 19, 68 and 117 scaled by X, e.g. 22.9, 82.0 and 141.1 at 1.206.
+        If PictureBox_StatusLEDs.Image IsNot Nothing Then PictureBox_StatusLEDs.Image.Dispose()
         PictureBox_StatusLEDs.Image = New Bitmap(PictureBox_StatusLEDs.Width, PictureBox_StatusLEDs.Height)
         Dim g As Graphics = Graphics.FromImage(PictureBox_StatusLEDs.Image)
         Using sf As New StringFormat
@@ -214,8 +218,10 @@ Partial Public Class FormRenleNix
                 rectF = New System.Drawing.RectangleF(117 * gScaleX, 0, 35 * gScaleX, PictureBox_StatusLEDs.Height)
                 g.DrawString("Scroll" & vbCrLf & "Lock", fnt, brs, rectF, sf)
             End Using
+            fnt.Dispose()
         End Using
         g.Dispose()
+        If PictureBox_Settings.Image IsNot Nothing Then PictureBox_Settings.Image.Dispose()
         PictureBox_Settings.Image = New Bitmap(PictureBox_Settings.Width, PictureBox_Settings.Height)
         g = Graphics.FromImage(PictureBox_Settings.Image)
         Using sf2 As New StringFormat
@@ -228,6 +234,7 @@ Partial Public Class FormRenleNix
                 ' The caption can be overridden by MessageText in the INI file.
                 g.DrawString(GetIniStr("General", "MessageText", "各種設定はここ"), fnt, brs, rectF, sf2)
             End Using
+            fnt.Dispose()
         End Using
         g.Dispose()
         ' The index 3 width scale uses its own margin and widths for the key rows. Every other

@@ -31,10 +31,14 @@ Public Class ToolStripButtonExColor
     End Property
 
     Private Sub UpdateImage()
-        ' Each colour change draws a new 16x16 swatch.
+        ' Each colour change draws a new 16x16 swatch and releases the previous one.
+        Dim previous As Image = Image
         Image = New Bitmap(16, 16)
+        If previous IsNot Nothing Then previous.Dispose()
         Dim g As Graphics = Graphics.FromImage(Image)
-        g.FillRectangle(New SolidBrush(_PaintColor), 0, 0, 16, 16)
+        Using br As New SolidBrush(_PaintColor)
+            g.FillRectangle(br, 0, 0, 16, 16)
+        End Using
         g.Dispose()
     End Sub
 End Class

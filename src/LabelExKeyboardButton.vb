@@ -740,7 +740,9 @@ Partial Public Class LabelExKeyboardButton
                         Using b As New SolidBrush(tcText)
                             '文字が"ろ"記号」の場合Courier New(英語フォント)を用いる
                             If _CaptionText(3) = "ろ" AndAlso i = 1 Then
-                                pevent.Graphics.DrawString(strTemp, New Font("New Courier", Me.Font.Size), b, rcText, sfTemp)
+                                Using fnt As New Font("Courier New", Me.Font.Size)
+                                    pevent.Graphics.DrawString(strTemp, fnt, b, rcText, sfTemp)
+                                End Using
                             Else
                                 pevent.Graphics.DrawString(strTemp, Me.Font, b, rcText, sfTemp)
                             End If
@@ -782,6 +784,7 @@ Partial Public Class LabelExKeyboardButton
                                 rcText.Y += (2 * GlobalValue.gScaleY)
                             Else
                                 rcText.Y += (4 * GlobalValue.gScaleY)
+                                fn.Dispose()
                                 fn = New Font(Me.Font.Name, Me.Font.Size + (5 * GlobalValue.gScaleFont))
                             End If
                         Case 2 '2nd
@@ -826,6 +829,7 @@ Partial Public Class LabelExKeyboardButton
                         System.Windows.Forms.ControlPaint.DrawStringDisabled(pevent.Graphics, txt, fn, _
                                       SystemColors.ControlLightLight, rcText, stf)
                     End If
+                    fn.Dispose()
                 Next
 
                 ' Pause and PrtSc keys get a 2-pixel bar across the middle, inset 5 pixels from
@@ -909,12 +913,14 @@ Partial Public Class LabelExKeyboardButton
                                 tcText = Me.ForeColor
                             End If
 
-                            Using b As New SolidBrush(tcText)
-                                pevent.Graphics.DrawString(vbCrLf & vbCrLf & "Lock", New Font("New Courier", (7 * GlobalValue.gScaleFont)), b, rcText, sf2)
+                            Using b As New SolidBrush(tcText), fnt As New Font("Courier New", (7 * GlobalValue.gScaleFont))
+                                pevent.Graphics.DrawString(vbCrLf & vbCrLf & "Lock", fnt, b, rcText, sf2)
                             End Using
                         Else
-                            System.Windows.Forms.ControlPaint.DrawStringDisabled(pevent.Graphics, vbCrLf & vbCrLf & "Lock", New Font("New Courier", (7 * GlobalValue.gScaleFont)), _
-                                          SystemColors.ControlLightLight, rcText, sf2)
+                            Using fnt As New Font("Courier New", (7 * GlobalValue.gScaleFont))
+                                System.Windows.Forms.ControlPaint.DrawStringDisabled(pevent.Graphics, vbCrLf & vbCrLf & "Lock", fnt, _
+                                              SystemColors.ControlLightLight, rcText, sf2)
+                            End Using
                         End If
                     End If
                 End If

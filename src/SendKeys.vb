@@ -23,15 +23,15 @@ Module SendKeys
 
         With objInput
             .type = type.INPUT_KEYBOARD
-            .ki.wVk = VirtualKeyCode
+            .u.ki.wVk = VirtualKeyCode
             ' Map type 0 turns the virtual key into a scan code; because KEYEVENTF_SCANCODE is not
             ' set, Windows still goes by wVk.
-            .ki.wScan = MapVirtualKey(VirtualKeyCode, 0)
+            .u.ki.wScan = MapVirtualKey(VirtualKeyCode, 0)
             ' The extended bit is combined with the caller's flag so that the key-up of an
             ' extended key carries it too.
-            .ki.dwFlags = ExtendedKeyFlagW(VirtualKeyCode) Or Flag
-            .ki.time = 0
-            .ki.dwExtraInfo = GetMessageExtraInfo()
+            .u.ki.dwFlags = ExtendedKeyFlagW(VirtualKeyCode) Or Flag
+            .u.ki.time = 0
+            .u.ki.dwExtraInfo = GetMessageExtraInfo()
             ' cbSize must be the marshalled size of the whole INPUT, which Windows checks.
             SendInput(1, objInput, Marshal.SizeOf(objInput))
         End With
@@ -62,21 +62,21 @@ Module SendKeys
         KEYEVENTF_UNICODE = &H4
     End Enum
 
-    <StructLayout(LayoutKind.Explicit)> Private Structure MOUSEINPUT
-        <FieldOffset(0)> Dim dx As Integer
-        <FieldOffset(4)> Dim dy As Integer
-        <FieldOffset(8)> Dim mouseData As Integer
-        <FieldOffset(12)> Dim dwFlags As Integer
-        <FieldOffset(16)> Dim time As Integer
-        <FieldOffset(20)> Dim dwExtraInfo As IntPtr
+    Private Structure MOUSEINPUT
+        Dim dx As Integer
+        Dim dy As Integer
+        Dim mouseData As Integer
+        Dim dwFlags As Integer
+        Dim time As Integer
+        Dim dwExtraInfo As IntPtr
     End Structure
 
-    <StructLayout(LayoutKind.Explicit)> Private Structure KEYBDINPUT
-        <FieldOffset(0)> Dim wVk As Integer
-        <FieldOffset(2)> Dim wScan As Short
-        <FieldOffset(4)> Dim dwFlags As dwFlags
-        <FieldOffset(8)> Dim time As Integer
-        <FieldOffset(12)> Dim dwExtraInfo As IntPtr
+    Private Structure KEYBDINPUT
+        Dim wVk As Short
+        Dim wScan As Short
+        Dim dwFlags As dwFlags
+        Dim time As Integer
+        Dim dwExtraInfo As IntPtr
     End Structure
 
     <StructLayout(LayoutKind.Explicit)> Private Structure HARDWAREINPUT
@@ -86,14 +86,19 @@ Module SendKeys
     End Structure
 
     ''' <summary>
-    ''' The mi, ki and hi fields all start at offset 4, mirroring the native union; type tells
+    ''' The mi, ki and hi fields share one union, which follows type at the union's own alignment
+    ''' as in the native structure: offset 4 in a 32-bit process, 8 in a 64-bit one. type tells
     ''' Windows which one to read.
     ''' </summary>
-    <StructLayout(LayoutKind.Explicit)> Private Structure INPUT
-        <FieldOffset(0)> Dim type As Integer
-        <FieldOffset(4)> Dim mi As MOUSEINPUT
-        <FieldOffset(4)> Dim ki As KEYBDINPUT
-        <FieldOffset(4)> Dim hi As HARDWAREINPUT
+    Private Structure INPUT
+        Dim type As Integer
+        Dim u As INPUTUNION
+    End Structure
+
+    <StructLayout(LayoutKind.Explicit)> Private Structure INPUTUNION
+        <FieldOffset(0)> Dim mi As MOUSEINPUT
+        <FieldOffset(0)> Dim ki As KEYBDINPUT
+        <FieldOffset(0)> Dim hi As HARDWAREINPUT
     End Structure
 
     Private Declare Function SendInput Lib "user32.dll" _

@@ -33,21 +33,26 @@ static void log_line(const char *format, ...)
     if (f != stderr) fclose(f);
 }
 
-/* Each INPUT as SendKeys.vb lays it out: type at byte 0, wVk at 4, wScan at 6, dwFlags at 8. */
-int SendInput(int count, const unsigned char *inputs, int size)
+/* INPUT as Windows lays it out, in a 32-bit or a 64-bit process alike. */
+typedef struct { int32_t dx, dy; uint32_t mouseData, dwFlags, time; uintptr_t dwExtraInfo; } MOUSEINPUT;
+typedef struct { uint16_t wVk, wScan; uint32_t dwFlags, time; uintptr_t dwExtraInfo; } KEYBDINPUT;
+typedef struct { uint32_t uMsg; uint16_t wParamL, wParamH; } HARDWAREINPUT;
+typedef struct { uint32_t type; union { MOUSEINPUT mi; KEYBDINPUT ki; HARDWAREINPUT hi; } u; } INPUT;
+
+/* Like Windows, sends nothing unless size is the size of an INPUT. */
+int SendInput(int count, const INPUT *inputs, int size)
 {
-    int i, type;
-    uint16_t vk;
-    uint32_t flags;
+    int i;
+    if (size != (int)sizeof(INPUT)) {
+        log_line("SendInput refused: size %d", size);
+        return 0;
+    }
     for (i = 0; i < count; i++) {
-        const unsigned char *input = inputs + (size_t)i * size;
-        memcpy(&type, input, 4);
-        if (type != INPUT_KEYBOARD) continue;
-        memcpy(&vk, input + 4, 2);
-        memcpy(&flags, input + 8, 4);
-        if (vk == VK_KANJI && !(flags & KEYEVENTF_KEYUP)) ime_open = !ime_open;
-        log_line("%d %s%s", vk, flags & KEYEVENTF_KEYUP ? "up" : "down",
-                 flags & KEYEVENTF_EXTENDEDKEY ? " ext" : "");
+        const KEYBDINPUT *ki = &inputs[i].u.ki;
+        if (inputs[i].type != INPUT_KEYBOARD) continue;
+        if (ki->wVk == VK_KANJI && !(ki->dwFlags & KEYEVENTF_KEYUP)) ime_open = !ime_open;
+        log_line("%d %s%s", ki->wVk, ki->dwFlags & KEYEVENTF_KEYUP ? "up" : "down",
+                 ki->dwFlags & KEYEVENTF_EXTENDEDKEY ? " ext" : "");
     }
     return count;
 }

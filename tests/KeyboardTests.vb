@@ -5,6 +5,7 @@ Public Class KeyboardTests
 
     Declare Function GetForegroundWindow Lib "user32" () As IntPtr
     Declare Function SetForegroundWindow Lib "user32" (ByVal hWnd As IntPtr) As Integer
+    Declare Function GetWindowThreadProcessId Lib "user32" (ByVal hWnd As IntPtr, ByRef processId As Integer) As Integer
 
     <Fact>
     Public Sub StartBuildsTheKeyboardFromRenleNixIni()
@@ -116,6 +117,14 @@ WidthKubun=5
         Tick()
         Assert.Equal({"foreground " & other.ToString}, Log())
         Assert.Equal(other, GetForegroundWindow())
+
+        ' A third window comes in front: the keyboard leaves the last one's input queue and joins the new one's.
+        Dim third As New IntPtr(&H20020)
+        SetForegroundWindow(third)
+        Log()
+        Tick()
+        Dim keyboard As Integer = GetWindowThreadProcessId(Form.Handle, 0)
+        Assert.Equal({$"attach {keyboard} {GetWindowThreadProcessId(other, 0)} 0", $"attach {keyboard} {GetWindowThreadProcessId(third, 0)} 1"}, Log())
     End Sub
 
     <Fact>
