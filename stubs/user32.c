@@ -6,7 +6,6 @@
 #include <stdlib.h>
 #include <stdarg.h>
 #include <stdint.h>
-#include <string.h>
 
 #define INPUT_KEYBOARD 1
 #define KEYEVENTF_EXTENDEDKEY 0x1
