@@ -21,30 +21,29 @@ Partial Public Class FormRenleNix
         Dim LabelExButton As KeyPadButton
         LabelExButton = CType(sender, KeyPadButton)
 
-        Dim RapidKey As Integer = LabelExButton.Key
+        Dim KeyCode As Integer = LabelExButton.Key
 
         ' Modifier buttons only latch and repaint; nothing is sent until a non-modifier key is
         ' clicked, and then they travel with it as flags.
-        Select Case RapidKey
+        Select Case KeyCode
             Case Keys.ShiftKey
                 _ShiftStatus = Not _ShiftStatus
-                ControlKeyOnOff(RapidKey, _ShiftStatus)
+                ControlKeyOnOff(KeyCode, _ShiftStatus)
 
             Case Keys.ControlKey
                 _CtrlStatus = Not _CtrlStatus
-                ControlKeyOnOff(RapidKey, _CtrlStatus)
+                ControlKeyOnOff(KeyCode, _CtrlStatus)
 
             Case Keys.LMenu
                 _AltStatus = Not _AltStatus
-                ControlKeyOnOff(RapidKey, _AltStatus)
+                ControlKeyOnOff(KeyCode, _AltStatus)
 
             Case Keys.LWin
                 _LWinStatus = Not _LWinStatus
-                ControlKeyOnOff(RapidKey, _LWinStatus)
+                ControlKeyOnOff(KeyCode, _LWinStatus)
 
             Case Else
                 ' 入力処理
-                Dim KeyCode As Integer = LabelExButton.Key
                 Dim VkCode As Integer = KeyCode
 
                 ' With NumLock off, keypad digits are remapped to navigation keys like a hardware
@@ -157,18 +156,18 @@ Partial Public Class FormRenleNix
         End If
 
         ' 自ウィンドウがアクティブなら Alt+Tab を送信してフォーカスを移す
-        Static IsDesktopBring As Boolean = False
+        Static IsAltTabSent As Boolean = False
 
         ' Alt+Tab is sent once per stretch of time this form is in front; the flag is reset only
         ' when another window comes forward, so it is not repeated every tick.
         Dim activeWindowHandle As IntPtr = GetForegroundWindow()
         If Me.Handle = activeWindowHandle Then
-            If Not IsDesktopBring Then
+            If Not IsAltTabSent Then
                 SendKeys.SendInput(Keys.Tab, False, False, True, False)
-                IsDesktopBring = True
+                IsAltTabSent = True
             End If
         Else
-            IsDesktopBring = False
+            IsAltTabSent = False
         End If
 
         ' NumLock
@@ -224,7 +223,7 @@ Partial Public Class FormRenleNix
     End Sub
 
     ' フォームのコンテキストメニュー表示
-    Private Sub PictureBox5_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox_Settings.MouseDown
+    Private Sub PictureBox_Settings_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox_Settings.MouseDown
         ContextMenuStrip_Settings.Show(PictureBox_Settings, 0, 0)
     End Sub
 

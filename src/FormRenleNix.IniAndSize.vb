@@ -139,11 +139,11 @@ Partial Public Class FormRenleNix
         MakeFormBackgroundImage(False)
     End Sub
 
-    Private Sub ToolStripMenuItemHeight_00_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripMenuItemHeight_00.Click, _
-                                                                                                              ToolStripMenuItemHeight_01.Click, _
-                                                                                                              ToolStripMenuItemHeight_02.Click, _
-                                                                                                              ToolStripMenuItemHeight_03.Click, _
-                                                                                                              ToolStripMenuItemHeight_04.Click
+    Private Sub ToolStripMenuItemHeight_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripMenuItemHeight_00.Click, _
+                                                                                                          ToolStripMenuItemHeight_01.Click, _
+                                                                                                          ToolStripMenuItemHeight_02.Click, _
+                                                                                                          ToolStripMenuItemHeight_03.Click, _
+                                                                                                          ToolStripMenuItemHeight_04.Click
         Dim idx As Integer = CInt(Microsoft.VisualBasic.Strings.Right(CType(sender, ToolStripMenuItem).Name, 2))
         '高さ区分パラメータを書き込む
         PutIniStr("General", "HeightKubun", CStr(idx))

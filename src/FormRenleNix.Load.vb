@@ -157,21 +157,21 @@ Partial Public Class FormRenleNix
         ' Pass 1 is the foreground, pass 2 the background, and every later pass the pressed
         ' colour. Extending the count past 3 would repeat the pressed colour.
         For cnt As Integer = 1 To 3
-            Dim tooltripcolor As ToolStripButtonExColor
+            Dim toolStripColor As ToolStripButtonExColor
             Dim colorDefault As String
             Dim colorKey As String
 
             Select Case cnt
                 Case 1
-                    tooltripcolor = ToolStripButtonExColorForeColor
+                    toolStripColor = ToolStripButtonExColorForeColor
                     colorKey = "CustomForeColor"
                     colorDefault = "Black"
                 Case 2
-                    tooltripcolor = ToolStripButtonExColorBackColor
+                    toolStripColor = ToolStripButtonExColorBackColor
                     colorKey = "CustomBackColor"
                     colorDefault = "LightGray"
                 Case Else
-                    tooltripcolor = ToolStripButtonExColorPressColor
+                    toolStripColor = ToolStripButtonExColorPressColor
                     colorKey = "CustomPressColor"
                     colorDefault = "DarkGray"
             End Select
@@ -179,9 +179,9 @@ Partial Public Class FormRenleNix
 
             Try
                 If addcolor.ToString.StartsWith("#") Then
-                    tooltripcolor.PaintColor = ColorTranslator.FromHtml(Replace(addcolor, "#", "0x"))
+                    toolStripColor.PaintColor = ColorTranslator.FromHtml(Replace(addcolor, "#", "0x"))
                 Else
-                    tooltripcolor.PaintColor = System.Drawing.Color.FromName(addcolor)
+                    toolStripColor.PaintColor = System.Drawing.Color.FromName(addcolor)
                 End If
             Catch ex As System.Exception
             End Try
@@ -219,17 +219,17 @@ Partial Public Class FormRenleNix
         ' Pass 1 is the lock foreground and every later pass the lock background. The defaults
         ' painted just above survive a failed parse.
         For cnt As Integer = 1 To 2
-            Dim tooltripcolor As ToolStripButtonExColor
+            Dim toolStripColor As ToolStripButtonExColor
             Dim colorDefault As String
             Dim colorKey As String
 
             Select Case cnt
                 Case 1
-                    tooltripcolor = ToolStripButtonExColorLockForeColor
+                    toolStripColor = ToolStripButtonExColorLockForeColor
                     colorKey = "ControlKeyLockForeColor"
                     colorDefault = "White"
                 Case Else
-                    tooltripcolor = ToolStripButtonExColorLockBackColor
+                    toolStripColor = ToolStripButtonExColorLockBackColor
                     colorKey = "ControlKeyLockBackColor"
                     colorDefault = "Black"
             End Select
@@ -237,9 +237,9 @@ Partial Public Class FormRenleNix
 
             Try
                 If addcolor.ToString.StartsWith("#") Then
-                    tooltripcolor.PaintColor = ColorTranslator.FromHtml(Replace(addcolor, "#", "0x"))
+                    toolStripColor.PaintColor = ColorTranslator.FromHtml(Replace(addcolor, "#", "0x"))
                 Else
-                    tooltripcolor.PaintColor = System.Drawing.Color.FromName(addcolor)
+                    toolStripColor.PaintColor = System.Drawing.Color.FromName(addcolor)
                 End If
             Catch ex As System.Exception
             End Try

@@ -29,7 +29,7 @@ Module SendKeys
             .u.ki.wScan = MapVirtualKey(VirtualKeyCode, 0)
             ' The extended bit is combined with the caller's flag so that the key-up of an
             ' extended key carries it too.
-            .u.ki.dwFlags = ExtendedKeyFlagW(VirtualKeyCode) Or Flag
+            .u.ki.dwFlags = ExtendedKeyFlag(VirtualKeyCode) Or Flag
             .u.ki.time = 0
             .u.ki.dwExtraInfo = GetMessageExtraInfo()
             ' cbSize must be the marshalled size of the whole INPUT, which Windows checks.
@@ -40,12 +40,12 @@ Module SendKeys
     ''' <summary>
     ''' Keys listed here are sent as extended keys; any other code gets no extra flag.
     ''' </summary>
-    Private Function ExtendedKeyFlagW(ByVal Key As Integer) As dwFlags
-        ExtendedKeyFlagW = 0
+    Private Function ExtendedKeyFlag(ByVal Key As Integer) As dwFlags
+        ExtendedKeyFlag = 0
         Select Case Key
             Case &H3, &H21, &H22, &H23, &H24, &H25, &H26, &H27, &H28, &H2C, _
                  &H2D, &H2E, &H6F, &H90, &HA1, &HA3, &HA5
-                ExtendedKeyFlagW = dwFlags.KEYEVENTF_EXTENDEDKEY
+                ExtendedKeyFlag = dwFlags.KEYEVENTF_EXTENDEDKEY
         End Select
     End Function
 
