@@ -123,7 +123,6 @@ Partial Public Class FormRenleNix
                         End If
                         button.Invalidate()
                     End If
-                    button = Nothing
                 End If
             Next j
         Next i
@@ -551,7 +550,6 @@ Partial Public Class FormRenleNix
                 LabelExButton.ForeColor = _ForeColor
                 LabelExButton.ButtonColor = _ButtonColor
                 LabelExButton.PressColor = _PressColor
-                LabelExButton = Nothing
             Next j
         Next i
 

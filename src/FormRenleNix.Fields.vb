@@ -116,8 +116,7 @@ Partial Public Class FormRenleNix
             If (m.WParam.ToInt32 And &HFFF0) = &HF010 Then
                 ' The low four bits of wParam are used by the system, hence the mask. Moving is
                 ' refused only while _Move is False.
-                If (_Move) Then
-                Else
+                If Not _Move Then
                     'ウィンドウの移動を禁止する
                     m.Result = IntPtr.Zero
                     Return

@@ -62,7 +62,7 @@ Partial Public Class FormRenleNix
                 End If
             End With
         End If
-        Return CType(AppPath, String)
+        Return AppPath
     End Function
 
     ''' <summary>
@@ -78,10 +78,9 @@ Partial Public Class FormRenleNix
         Else
             strFullPath = GetAppPath() & My.Application.Info.AssemblyName & ".ini"
         End If
-        Dim RetVal As Object = New System.Text.StringBuilder(1024)
-        Dim tmp As String = DefVal
+        Dim RetVal As New System.Text.StringBuilder(1024)
 
-        Dim Ret As Integer = GetPrivateProfileString(Section, Key, tmp, RetVal, RetVal.Capacity, strFullPath)
+        GetPrivateProfileString(Section, Key, DefVal, RetVal, RetVal.Capacity, strFullPath)
 
         Return RetVal.ToString
     End Function
@@ -209,7 +208,7 @@ Partial Public Class FormRenleNix
             sf.LineAlignment = StringAlignment.Center
             sf.Alignment = StringAlignment.Near
             g.TextRenderingHint = System.Drawing.Text.TextRenderingHint.AntiAlias
-            Dim fnt As New Font(_DefaultFontName, CSng(8 * gScaleFont), FontStyle.Regular)
+            Dim fnt As New Font(_DefaultFontName, 8 * gScaleFont, FontStyle.Regular)
             Using brs As New SolidBrush(Me.ForeColor)
                 rectF = New System.Drawing.RectangleF(19 * gScaleX, 0, 35 * gScaleX, PictureBox_StatusLEDs.Height)
                 g.DrawString("Num" & vbCrLf & "Lock", fnt, brs, rectF, sf)
@@ -228,7 +227,7 @@ Partial Public Class FormRenleNix
             sf2.LineAlignment = StringAlignment.Center
             sf2.Alignment = StringAlignment.Center
             g.TextRenderingHint = System.Drawing.Text.TextRenderingHint.AntiAlias
-            Dim fnt As New Font(_DefaultFontName, CSng(11 * gScaleFont), FontStyle.Regular)
+            Dim fnt As New Font(_DefaultFontName, 11 * gScaleFont, FontStyle.Regular)
             Using brs As New SolidBrush(Me.ForeColor)
                 rectF = New System.Drawing.RectangleF(0, 0, PictureBox_Settings.Width, PictureBox_Settings.Height)
                 ' The caption can be overridden by MessageText in the INI file.

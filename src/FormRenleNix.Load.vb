@@ -63,7 +63,7 @@ Partial Public Class FormRenleNix
                     ' fails, the exception is swallowed and the colour set just above is kept. An
                     ' unknown colour name goes through FromName, which does not throw, so the
                     ' default is not restored in that case.
-                    If sval.ToString.StartsWith("#") Then
+                    If sval.StartsWith("#") Then
                         .PaintColor = ColorTranslator.FromHtml(Replace(sval, "#", "0x"))
                     Else
                         .PaintColor = System.Drawing.Color.FromName(sval)
@@ -178,7 +178,7 @@ Partial Public Class FormRenleNix
             Dim addcolor As String = GetIniStr(Section, colorKey, colorDefault, "")
 
             Try
-                If addcolor.ToString.StartsWith("#") Then
+                If addcolor.StartsWith("#") Then
                     toolStripColor.PaintColor = ColorTranslator.FromHtml(Replace(addcolor, "#", "0x"))
                 Else
                     toolStripColor.PaintColor = System.Drawing.Color.FromName(addcolor)
@@ -236,7 +236,7 @@ Partial Public Class FormRenleNix
             Dim addcolor As String = GetIniStr(Section, colorKey, colorDefault, "")
 
             Try
-                If addcolor.ToString.StartsWith("#") Then
+                If addcolor.StartsWith("#") Then
                     toolStripColor.PaintColor = ColorTranslator.FromHtml(Replace(addcolor, "#", "0x"))
                 Else
                     toolStripColor.PaintColor = System.Drawing.Color.FromName(addcolor)

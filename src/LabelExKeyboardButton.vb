@@ -503,11 +503,7 @@ Partial Public Class LabelExKeyboardButton
             rc2.Width = CInt(rc2.Width - sz.Width / 2)
             rc2.Height = CInt(rc2.Height * 2 / 5)
 
-            If _Style = 6 Then
-                path = GetRoundRectGraphicsPath(rc2, 1.1)
-            Else
-                path = GetRoundRectGraphicsPath(rc2, 1.1)
-            End If
+            path = GetRoundRectGraphicsPath(rc2, 1.1)
 
             '角の丸い白い長方形を描く
             Using b As Brush = New Drawing2D.LinearGradientBrush(rc2, _
@@ -653,7 +649,7 @@ Partial Public Class LabelExKeyboardButton
         End If
 
         '画像がある場合は描画する
-        If Me.Image Is Nothing = False Then
+        If Me.Image IsNot Nothing Then
             '画像を置くポイント取得
             Dim ptImg As PointF
             ' The image is scaled by gScaleFont and centred on the client area, not on rc. A 32x32
@@ -779,7 +775,7 @@ Partial Public Class LabelExKeyboardButton
                                 ' The layout width is divided by the 0.8 horizontal scale, so
                                 ' after scaling it still spans the key. For example, 150 / 0.8 =
                                 ' 187.5, drawn back at 150.
-                                rcText = New Rectangle(Me.ClientRectangle.X, Me.ClientRectangle.Y + 2, Me.ClientRectangle.Width / 0.8, Me.ClientRectangle.Height / 1)
+                                rcText = New Rectangle(Me.ClientRectangle.X, Me.ClientRectangle.Y + 2, Me.ClientRectangle.Width / 0.8, Me.ClientRectangle.Height)
                             ElseIf txt.StartsWith("Pause") OrElse txt.StartsWith("PrtSc") Then
                                 rcText.Y += (2 * GlobalValue.gScaleY)
                             Else
