@@ -70,7 +70,7 @@ Partial Public Class FormRenleNix
                 ' not sent as a modifier as well.
                 If _CtrlStatus Then
                     If KeyCode = Keys.Pause Then
-                        VkCode = &H3   ' Ctrl+BREAK
+                        VkCode = Keys.Cancel   ' Ctrl+BREAK
                         _CtrlStatus = False
                     End If
                 End If

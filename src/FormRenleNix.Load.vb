@@ -250,19 +250,19 @@ Partial Public Class FormRenleNix
         FontDefault = New System.Drawing.Font(_DefaultFontName, 18.0!, System.Drawing.FontStyle.Regular)
 
         'フォームデザイン呼び出し
-        _Buttons(0, 0) = New KeyPadButton("ESC", 27)
-        _Buttons(0, 1) = New KeyPadButton("F1", 112)
-        _Buttons(0, 2) = New KeyPadButton("F2", 113)
-        _Buttons(0, 3) = New KeyPadButton("F3", 114)
-        _Buttons(0, 4) = New KeyPadButton("F4", 115)
-        _Buttons(0, 5) = New KeyPadButton("F5", 116)
-        _Buttons(0, 6) = New KeyPadButton("F6", 117)
-        _Buttons(0, 7) = New KeyPadButton("F7", 118)
-        _Buttons(0, 8) = New KeyPadButton("F8", 119)
-        _Buttons(0, 9) = New KeyPadButton("F9", 120)
-        _Buttons(0, 10) = New KeyPadButton("F10", 121)
-        _Buttons(0, 11) = New KeyPadButton("F11", 122)
-        _Buttons(0, 12) = New KeyPadButton("F12", 123)
+        _Buttons(0, 0) = New KeyPadButton("ESC", Keys.Escape)
+        _Buttons(0, 1) = New KeyPadButton("F1", Keys.F1)
+        _Buttons(0, 2) = New KeyPadButton("F2", Keys.F2)
+        _Buttons(0, 3) = New KeyPadButton("F3", Keys.F3)
+        _Buttons(0, 4) = New KeyPadButton("F4", Keys.F4)
+        _Buttons(0, 5) = New KeyPadButton("F5", Keys.F5)
+        _Buttons(0, 6) = New KeyPadButton("F6", Keys.F6)
+        _Buttons(0, 7) = New KeyPadButton("F7", Keys.F7)
+        _Buttons(0, 8) = New KeyPadButton("F8", Keys.F8)
+        _Buttons(0, 9) = New KeyPadButton("F9", Keys.F9)
+        _Buttons(0, 10) = New KeyPadButton("F10", Keys.F10)
+        _Buttons(0, 11) = New KeyPadButton("F11", Keys.F11)
+        _Buttons(0, 12) = New KeyPadButton("F12", Keys.F12)
 
         For idx As Integer = 0 To 12
             With _Buttons(0, idx)
@@ -302,21 +302,21 @@ Partial Public Class FormRenleNix
         Next
         ' With four texts, the first two are the unshifted and shifted characters and the third
         ' and fourth the kana, as the labels show. Keys with one text show just that label.
-        _Buttons(1, 0) = New KeyPadButton("漢字", 25)
-        _Buttons(1, 1) = New KeyPadButton("1", "!", "ぬ", "", 49)
-        _Buttons(1, 2) = New KeyPadButton("2", """", "ふ", "", 50)
-        _Buttons(1, 3) = New KeyPadButton("3", "#", "あ", "ぁ", 51)
-        _Buttons(1, 4) = New KeyPadButton("4", "$", "う", "ぅ", 52)
-        _Buttons(1, 5) = New KeyPadButton("5", "%", "え", "ぇ", 53)
-        _Buttons(1, 6) = New KeyPadButton("6", "&", "お", "ぉ", 54)
-        _Buttons(1, 7) = New KeyPadButton("7", "'", "や", "ゃ", 55)
-        _Buttons(1, 8) = New KeyPadButton("8", "(", "ゆ", "ゅ", 56)
-        _Buttons(1, 9) = New KeyPadButton("9", ")", "よ", "ょ", 57)
-        _Buttons(1, 10) = New KeyPadButton("0", " ", "わ", "を", 48)
-        _Buttons(1, 11) = New KeyPadButton("-", "=", "ほ", "", 189)
-        _Buttons(1, 12) = New KeyPadButton("^", "~", "へ", "", 222)
-        _Buttons(1, 13) = New KeyPadButton("\", "|", "ー", "", 220)
-        _Buttons(1, 14) = New KeyPadButton("Back" & vbCrLf & "Space", 8)
+        _Buttons(1, 0) = New KeyPadButton("漢字", Keys.KanjiMode)
+        _Buttons(1, 1) = New KeyPadButton("1", "!", "ぬ", "", Keys.D1)
+        _Buttons(1, 2) = New KeyPadButton("2", """", "ふ", "", Keys.D2)
+        _Buttons(1, 3) = New KeyPadButton("3", "#", "あ", "ぁ", Keys.D3)
+        _Buttons(1, 4) = New KeyPadButton("4", "$", "う", "ぅ", Keys.D4)
+        _Buttons(1, 5) = New KeyPadButton("5", "%", "え", "ぇ", Keys.D5)
+        _Buttons(1, 6) = New KeyPadButton("6", "&", "お", "ぉ", Keys.D6)
+        _Buttons(1, 7) = New KeyPadButton("7", "'", "や", "ゃ", Keys.D7)
+        _Buttons(1, 8) = New KeyPadButton("8", "(", "ゆ", "ゅ", Keys.D8)
+        _Buttons(1, 9) = New KeyPadButton("9", ")", "よ", "ょ", Keys.D9)
+        _Buttons(1, 10) = New KeyPadButton("0", " ", "わ", "を", Keys.D0)
+        _Buttons(1, 11) = New KeyPadButton("-", "=", "ほ", "", Keys.OemMinus)
+        _Buttons(1, 12) = New KeyPadButton("^", "~", "へ", "", Keys.Oem7)
+        _Buttons(1, 13) = New KeyPadButton("\", "|", "ー", "", Keys.Oem5)
+        _Buttons(1, 14) = New KeyPadButton("Back" & vbCrLf & "Space", Keys.Back)
 
         For idx As Integer = 0 To 14
             With _Buttons(1, idx)
@@ -344,21 +344,21 @@ Partial Public Class FormRenleNix
             TableLayoutPanel2.Controls.Add(_Buttons(1, idx))
         Next
         ' Tab and Enter get 14 points, and the letter keys fall to 11.
-        _Buttons(2, 0) = New KeyPadButton("Tab↹", 9)
+        _Buttons(2, 0) = New KeyPadButton("Tab↹", Keys.Tab)
 
-        _Buttons(2, 1) = New KeyPadButton("", "Q", "た", "", 81)
-        _Buttons(2, 2) = New KeyPadButton("", "W", "て", "", 87)
-        _Buttons(2, 3) = New KeyPadButton("", "E", "い", "", 69)
-        _Buttons(2, 4) = New KeyPadButton("", "R", "す", "", 82)
-        _Buttons(2, 5) = New KeyPadButton("", "T", "か", "", 84)
-        _Buttons(2, 6) = New KeyPadButton("", "Y", "ん", "", 89)
-        _Buttons(2, 7) = New KeyPadButton("", "U", "な", "", 85)
-        _Buttons(2, 8) = New KeyPadButton("", "I", "に", "", 73)
-        _Buttons(2, 9) = New KeyPadButton("", "O", "ら", "", 79)
-        _Buttons(2, 10) = New KeyPadButton("", "P", "せ", "", 80)
-        _Buttons(2, 11) = New KeyPadButton("@", "`", "゛", "", 192)
-        _Buttons(2, 12) = New KeyPadButton("[", "{", "゜", "「", 219)
-        _Buttons(2, 13) = New KeyPadButton("Enter", 13)
+        _Buttons(2, 1) = New KeyPadButton("", "Q", "た", "", Keys.Q)
+        _Buttons(2, 2) = New KeyPadButton("", "W", "て", "", Keys.W)
+        _Buttons(2, 3) = New KeyPadButton("", "E", "い", "", Keys.E)
+        _Buttons(2, 4) = New KeyPadButton("", "R", "す", "", Keys.R)
+        _Buttons(2, 5) = New KeyPadButton("", "T", "か", "", Keys.T)
+        _Buttons(2, 6) = New KeyPadButton("", "Y", "ん", "", Keys.Y)
+        _Buttons(2, 7) = New KeyPadButton("", "U", "な", "", Keys.U)
+        _Buttons(2, 8) = New KeyPadButton("", "I", "に", "", Keys.I)
+        _Buttons(2, 9) = New KeyPadButton("", "O", "ら", "", Keys.O)
+        _Buttons(2, 10) = New KeyPadButton("", "P", "せ", "", Keys.P)
+        _Buttons(2, 11) = New KeyPadButton("@", "`", "゛", "", Keys.Oem3)
+        _Buttons(2, 12) = New KeyPadButton("[", "{", "゜", "「", Keys.Oem4)
+        _Buttons(2, 13) = New KeyPadButton("Enter", Keys.Enter)
 
         For idx As Integer = 0 To 13
             With _Buttons(2, idx)
@@ -387,22 +387,22 @@ Partial Public Class FormRenleNix
         Next
 
 
-        _Buttons(3, 0) = New KeyPadButton("Caps Lock", "英数", "", "", 20)
-        _Buttons(3, 1) = New KeyPadButton("", "A", "ち", "", 65)
-        _Buttons(3, 2) = New KeyPadButton("", "S", "と", "", 83)
-        _Buttons(3, 3) = New KeyPadButton("", "D", "し", "", 68)
-        _Buttons(3, 4) = New KeyPadButton("", "F", "は", "", 70)
-        _Buttons(3, 5) = New KeyPadButton("", "G", "き", "", 71)
-        _Buttons(3, 6) = New KeyPadButton("", "H", "く", "", 72)
-        _Buttons(3, 7) = New KeyPadButton("", "J", "ま", "", 74)
-        _Buttons(3, 8) = New KeyPadButton("", "K", "の", "", 75)
-        _Buttons(3, 9) = New KeyPadButton("", "L", "り", "", 76)
-        _Buttons(3, 10) = New KeyPadButton(";", "+", "れ", "", 187)
-        _Buttons(3, 11) = New KeyPadButton(":", "*", "け", "", 186)
-        _Buttons(3, 12) = New KeyPadButton("]", "}", "む", "」", 221)
+        _Buttons(3, 0) = New KeyPadButton("Caps Lock", "英数", "", "", Keys.CapsLock)
+        _Buttons(3, 1) = New KeyPadButton("", "A", "ち", "", Keys.A)
+        _Buttons(3, 2) = New KeyPadButton("", "S", "と", "", Keys.S)
+        _Buttons(3, 3) = New KeyPadButton("", "D", "し", "", Keys.D)
+        _Buttons(3, 4) = New KeyPadButton("", "F", "は", "", Keys.F)
+        _Buttons(3, 5) = New KeyPadButton("", "G", "き", "", Keys.G)
+        _Buttons(3, 6) = New KeyPadButton("", "H", "く", "", Keys.H)
+        _Buttons(3, 7) = New KeyPadButton("", "J", "ま", "", Keys.J)
+        _Buttons(3, 8) = New KeyPadButton("", "K", "の", "", Keys.K)
+        _Buttons(3, 9) = New KeyPadButton("", "L", "り", "", Keys.L)
+        _Buttons(3, 10) = New KeyPadButton(";", "+", "れ", "", Keys.Oemplus)
+        _Buttons(3, 11) = New KeyPadButton(":", "*", "け", "", Keys.Oem1)
+        _Buttons(3, 12) = New KeyPadButton("]", "}", "む", "」", Keys.Oem6)
         ' This cell shares code 13 with the Enter key in the row above, so both parts send the
         ' same key.
-        _Buttons(3, 13) = New KeyPadButton("↵", 13)
+        _Buttons(3, 13) = New KeyPadButton("↵", Keys.Enter)
 
         For idx As Integer = 0 To 13
             With _Buttons(3, idx)
@@ -430,19 +430,19 @@ Partial Public Class FormRenleNix
             TableLayoutPanel4.Controls.Add(_Buttons(3, idx))
         Next
 
-        _Buttons(4, 0) = New KeyPadButton("⇧Shift", 16)
-        _Buttons(4, 1) = New KeyPadButton("", "Z", "つ", "っ", 90)
-        _Buttons(4, 2) = New KeyPadButton("", "X", "さ", "", 88)
-        _Buttons(4, 3) = New KeyPadButton("", "C", "そ", "", 67)
-        _Buttons(4, 4) = New KeyPadButton("", "V", "ひ", "", 86)
-        _Buttons(4, 5) = New KeyPadButton("", "B", "こ", "", 66)
-        _Buttons(4, 6) = New KeyPadButton("", "N", "み", "", 78)
-        _Buttons(4, 7) = New KeyPadButton("", "M", "も", "", 77)
-        _Buttons(4, 8) = New KeyPadButton(",", "<", "ね", "、", 188)
-        _Buttons(4, 9) = New KeyPadButton(".", ">", "る", "。", 190)
-        _Buttons(4, 10) = New KeyPadButton("/", "?", "め", "・", 191)
-        _Buttons(4, 11) = New KeyPadButton("\", "_", "ろ", "", 226)
-        _Buttons(4, 12) = New KeyPadButton("⇧Shift", 161)
+        _Buttons(4, 0) = New KeyPadButton("⇧Shift", Keys.ShiftKey)
+        _Buttons(4, 1) = New KeyPadButton("", "Z", "つ", "っ", Keys.Z)
+        _Buttons(4, 2) = New KeyPadButton("", "X", "さ", "", Keys.X)
+        _Buttons(4, 3) = New KeyPadButton("", "C", "そ", "", Keys.C)
+        _Buttons(4, 4) = New KeyPadButton("", "V", "ひ", "", Keys.V)
+        _Buttons(4, 5) = New KeyPadButton("", "B", "こ", "", Keys.B)
+        _Buttons(4, 6) = New KeyPadButton("", "N", "み", "", Keys.N)
+        _Buttons(4, 7) = New KeyPadButton("", "M", "も", "", Keys.M)
+        _Buttons(4, 8) = New KeyPadButton(",", "<", "ね", "、", Keys.Oemcomma)
+        _Buttons(4, 9) = New KeyPadButton(".", ">", "る", "。", Keys.OemPeriod)
+        _Buttons(4, 10) = New KeyPadButton("/", "?", "め", "・", Keys.Oem2)
+        _Buttons(4, 11) = New KeyPadButton("\", "_", "ろ", "", Keys.Oem102)
+        _Buttons(4, 12) = New KeyPadButton("⇧Shift", Keys.RShiftKey)
 
         For idx As Integer = 0 To 12
             With _Buttons(4, idx)
@@ -470,22 +470,22 @@ Partial Public Class FormRenleNix
             TableLayoutPanel5.Controls.Add(_Buttons(4, idx))
         Next
 
-        _Buttons(5, 0) = New KeyPadButton("Ctrl", 17)
-        _Buttons(5, 1) = New KeyPadButton(vbCrLf & vbCrLf & "Lock", 91)
-        _Buttons(5, 2) = New KeyPadButton("Alt", 164)
+        _Buttons(5, 0) = New KeyPadButton("Ctrl", Keys.ControlKey)
+        _Buttons(5, 1) = New KeyPadButton(vbCrLf & vbCrLf & "Lock", Keys.LWin)
+        _Buttons(5, 2) = New KeyPadButton("Alt", Keys.LMenu)
 
-        _Buttons(5, 3) = New KeyPadButton("無変換", 29)
+        _Buttons(5, 3) = New KeyPadButton("無変換", Keys.IMENonconvert)
 
-        _Buttons(5, 4) = New KeyPadButton("Space", 32)
+        _Buttons(5, 4) = New KeyPadButton("Space", Keys.Space)
 
-        _Buttons(5, 5) = New KeyPadButton("変換", 28)
+        _Buttons(5, 5) = New KeyPadButton("変換", Keys.IMEConvert)
 
-        _Buttons(5, 6) = New KeyPadButton("カタカナ" & vbCrLf & "ひらがな" & vbCrLf & "ローマ字", 21)
+        _Buttons(5, 6) = New KeyPadButton("カタカナ" & vbCrLf & "ひらがな" & vbCrLf & "ローマ字", Keys.KanaMode)
 
-        _Buttons(5, 7) = New KeyPadButton("Alt", 165)
-        _Buttons(5, 8) = New KeyPadButton("", 92)
-        _Buttons(5, 9) = New KeyPadButton("", 93)
-        _Buttons(5, 10) = New KeyPadButton("Ctrl", 163)
+        _Buttons(5, 7) = New KeyPadButton("Alt", Keys.RMenu)
+        _Buttons(5, 8) = New KeyPadButton("", Keys.RWin)
+        _Buttons(5, 9) = New KeyPadButton("", Keys.Apps)
+        _Buttons(5, 10) = New KeyPadButton("Ctrl", Keys.RControlKey)
 
         For idx As Integer = 0 To 10
             With _Buttons(5, idx)
@@ -519,15 +519,15 @@ Partial Public Class FormRenleNix
             TableLayoutPanel6.Controls.Add(_Buttons(5, idx))
         Next
 
-        _Buttons(6, 0) = New KeyPadButton("Insert", 45)
-        _Buttons(6, 1) = New KeyPadButton("Home", 36)
+        _Buttons(6, 0) = New KeyPadButton("Insert", Keys.Insert)
+        _Buttons(6, 1) = New KeyPadButton("Home", Keys.Home)
 
-        _Buttons(6, 2) = New KeyPadButton("Page" & vbCrLf & "Up", 33)
+        _Buttons(6, 2) = New KeyPadButton("Page" & vbCrLf & "Up", Keys.PageUp)
 
-        _Buttons(6, 3) = New KeyPadButton("Delete", 46)
-        _Buttons(6, 4) = New KeyPadButton("End", 35)
+        _Buttons(6, 3) = New KeyPadButton("Delete", Keys.Delete)
+        _Buttons(6, 4) = New KeyPadButton("End", Keys.End)
 
-        _Buttons(6, 5) = New KeyPadButton("Page" & vbCrLf & "Down", 34)
+        _Buttons(6, 5) = New KeyPadButton("Page" & vbCrLf & "Down", Keys.PageDown)
 
         For idx As Integer = 0 To 5
             With _Buttons(6, idx)
@@ -555,10 +555,10 @@ Partial Public Class FormRenleNix
             TableLayoutPanel7.Controls.Add(_Buttons(6, idx))
         Next
 
-        _Buttons(7, 0) = New KeyPadButton("↑", 38)
-        _Buttons(7, 1) = New KeyPadButton("←", 37)
-        _Buttons(7, 2) = New KeyPadButton("↓", 40)
-        _Buttons(7, 3) = New KeyPadButton("→", 39)
+        _Buttons(7, 0) = New KeyPadButton("↑", Keys.Up)
+        _Buttons(7, 1) = New KeyPadButton("←", Keys.Left)
+        _Buttons(7, 2) = New KeyPadButton("↓", Keys.Down)
+        _Buttons(7, 3) = New KeyPadButton("→", Keys.Right)
 
         For idx As Integer = 0 To 3
             With _Buttons(7, idx)
@@ -588,24 +588,24 @@ Partial Public Class FormRenleNix
             End If
         Next
 
-        _Buttons(9, 0) = New KeyPadButton("Num" & vbCrLf & "Lock", 144)
+        _Buttons(9, 0) = New KeyPadButton("Num" & vbCrLf & "Lock", Keys.NumLock)
 
-        _Buttons(9, 1) = New KeyPadButton("/", 111)
-        _Buttons(9, 2) = New KeyPadButton("*", 106)
-        _Buttons(9, 3) = New KeyPadButton("-", 109)
-        _Buttons(9, 4) = New KeyPadButton("7", "Home", "", "", 103)
-        _Buttons(9, 5) = New KeyPadButton("8", "↑", "", "", 104)
-        _Buttons(9, 6) = New KeyPadButton("9", "PgUp", "", "", 105)
-        _Buttons(9, 7) = New KeyPadButton("+", 107)
-        _Buttons(9, 8) = New KeyPadButton("4", "←", "", "", 100)
-        _Buttons(9, 9) = New KeyPadButton("5", "", "", "", 101)
-        _Buttons(9, 10) = New KeyPadButton("6", "→", "", "", 102)
-        _Buttons(9, 11) = New KeyPadButton("1", "End", "", "", 97)
-        _Buttons(9, 12) = New KeyPadButton("2", "↓", "", "", 98)
-        _Buttons(9, 13) = New KeyPadButton("3", "PgDn", "", "", 99)
-        _Buttons(9, 14) = New KeyPadButton("Enter", 13)
-        _Buttons(9, 15) = New KeyPadButton("0", "Ins", "", "", 96)
-        _Buttons(9, 16) = New KeyPadButton(".", "Del", "", "", 110)
+        _Buttons(9, 1) = New KeyPadButton("/", Keys.Divide)
+        _Buttons(9, 2) = New KeyPadButton("*", Keys.Multiply)
+        _Buttons(9, 3) = New KeyPadButton("-", Keys.Subtract)
+        _Buttons(9, 4) = New KeyPadButton("7", "Home", "", "", Keys.NumPad7)
+        _Buttons(9, 5) = New KeyPadButton("8", "↑", "", "", Keys.NumPad8)
+        _Buttons(9, 6) = New KeyPadButton("9", "PgUp", "", "", Keys.NumPad9)
+        _Buttons(9, 7) = New KeyPadButton("+", Keys.Add)
+        _Buttons(9, 8) = New KeyPadButton("4", "←", "", "", Keys.NumPad4)
+        _Buttons(9, 9) = New KeyPadButton("5", "", "", "", Keys.NumPad5)
+        _Buttons(9, 10) = New KeyPadButton("6", "→", "", "", Keys.NumPad6)
+        _Buttons(9, 11) = New KeyPadButton("1", "End", "", "", Keys.NumPad1)
+        _Buttons(9, 12) = New KeyPadButton("2", "↓", "", "", Keys.NumPad2)
+        _Buttons(9, 13) = New KeyPadButton("3", "PgDn", "", "", Keys.NumPad3)
+        _Buttons(9, 14) = New KeyPadButton("Enter", Keys.Enter)
+        _Buttons(9, 15) = New KeyPadButton("0", "Ins", "", "", Keys.NumPad0)
+        _Buttons(9, 16) = New KeyPadButton(".", "Del", "", "", Keys.Decimal)
 
         For idx As Integer = 0 To 16
             With _Buttons(9, idx)
@@ -642,10 +642,10 @@ Partial Public Class FormRenleNix
 
         ' This row is built after row 9. The array index order does not affect layout, because
         ' each row fills its own panel.
-        _Buttons(8, 0) = New KeyPadButton("PrtSc", "SysRq", "", "", 44)
+        _Buttons(8, 0) = New KeyPadButton("PrtSc", "SysRq", "", "", Keys.PrintScreen)
 
-        _Buttons(8, 1) = New KeyPadButton("Scroll" & vbCrLf & "Lock", 145)
-        _Buttons(8, 2) = New KeyPadButton("Pause", "Break", "", "", 19)
+        _Buttons(8, 1) = New KeyPadButton("Scroll" & vbCrLf & "Lock", Keys.Scroll)
+        _Buttons(8, 2) = New KeyPadButton("Pause", "Break", "", "", Keys.Pause)
 
         For idx As Integer = 0 To 2
             With _Buttons(8, idx)

@@ -6,16 +6,16 @@ Module SendKeys
     ''' order after it, so the combination is held only around this one key press.
     ''' </summary>
     Public Sub SendInput(ByVal VirtualKeyCode As Integer, ByVal ShiftStatus As Boolean, ByVal CtrlStatus As Boolean, ByVal AltStatus As Boolean, ByVal LWinStatus As Boolean)
-        If ShiftStatus = True Then SendInput(&H10, 0)
-        If CtrlStatus = True Then SendInput(&H11, 0)
-        If AltStatus = True Then SendInput(&HA4, 0)
-        If LWinStatus = True Then SendInput(&H5B, 0) ' Winkey
+        If ShiftStatus = True Then SendInput(Keys.ShiftKey, 0)
+        If CtrlStatus = True Then SendInput(Keys.ControlKey, 0)
+        If AltStatus = True Then SendInput(Keys.LMenu, 0)
+        If LWinStatus = True Then SendInput(Keys.LWin, 0) ' Winkey
         SendInput(VirtualKeyCode, 0)
         SendInput(VirtualKeyCode, dwFlags.KEYEVENTF_KEYUP)
-        If LWinStatus = True Then SendInput(&H5B, dwFlags.KEYEVENTF_KEYUP) ' Winkey
-        If AltStatus = True Then SendInput(&HA4, dwFlags.KEYEVENTF_KEYUP)
-        If CtrlStatus = True Then SendInput(&H11, dwFlags.KEYEVENTF_KEYUP)
-        If ShiftStatus = True Then SendInput(&H10, dwFlags.KEYEVENTF_KEYUP)
+        If LWinStatus = True Then SendInput(Keys.LWin, dwFlags.KEYEVENTF_KEYUP) ' Winkey
+        If AltStatus = True Then SendInput(Keys.LMenu, dwFlags.KEYEVENTF_KEYUP)
+        If CtrlStatus = True Then SendInput(Keys.ControlKey, dwFlags.KEYEVENTF_KEYUP)
+        If ShiftStatus = True Then SendInput(Keys.ShiftKey, dwFlags.KEYEVENTF_KEYUP)
     End Sub
 
     Private Sub SendInput(ByVal VirtualKeyCode As Integer, ByVal Flag As dwFlags)
@@ -43,8 +43,9 @@ Module SendKeys
     Private Function ExtendedKeyFlag(ByVal Key As Integer) As dwFlags
         ExtendedKeyFlag = 0
         Select Case Key
-            Case &H3, &H21, &H22, &H23, &H24, &H25, &H26, &H27, &H28, &H2C, _
-                 &H2D, &H2E, &H6F, &H90, &HA1, &HA3, &HA5
+            Case Keys.Cancel, Keys.PageUp, Keys.PageDown, Keys.End, Keys.Home, Keys.Left, Keys.Up, Keys.Right, _
+                 Keys.Down, Keys.PrintScreen, Keys.Insert, Keys.Delete, Keys.Divide, Keys.NumLock, _
+                 Keys.RShiftKey, Keys.RControlKey, Keys.RMenu
                 ExtendedKeyFlag = dwFlags.KEYEVENTF_EXTENDEDKEY
         End Select
     End Function
