@@ -8,7 +8,7 @@ Partial Public Class FormRenleNix
 #Region "ロード"
 
     Private Sub FormRenleNix_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim Section As String, KeyName As String, sDefault As String
+        Dim Section As String
         Dim sval As String
         Dim FontDefault As System.Drawing.Font
         Dim HoseiKubun As Integer
@@ -52,26 +52,21 @@ Partial Public Class FormRenleNix
 
         '標準の背景色を設定する
         ToolStripSplitBackColor.PaintColor = SystemColors.Control
-        ' This loop runs exactly once; it only gives the colour read its own block.
-        For cnt As Integer = 1 To 1
-            With ToolStripSplitBackColor
-                KeyName = "BackColor"
-                sDefault = "Control"
-                sval = GetIniStr(Section, KeyName, sDefault, "")
-                Try
-                    ' The "#" is swapped for "0x" so the rest is read as a hex number. If parsing
-                    ' fails, the exception is swallowed and the colour set just above is kept. An
-                    ' unknown colour name goes through FromName, which does not throw, so the
-                    ' default is not restored in that case.
-                    If sval.StartsWith("#") Then
-                        .PaintColor = ColorTranslator.FromHtml(Replace(sval, "#", "0x"))
-                    Else
-                        .PaintColor = System.Drawing.Color.FromName(sval)
-                    End If
-                Catch ex As System.Exception
-                End Try
-            End With
-        Next
+        With ToolStripSplitBackColor
+            sval = GetIniStr(Section, "BackColor", "Control", "")
+            Try
+                ' The "#" is swapped for "0x" so the rest is read as a hex number. If parsing
+                ' fails, the exception is swallowed and the colour set just above is kept. An
+                ' unknown colour name goes through FromName, which does not throw, so the
+                ' default is not restored in that case.
+                If sval.StartsWith("#") Then
+                    .PaintColor = ColorTranslator.FromHtml(Replace(sval, "#", "0x"))
+                Else
+                    .PaintColor = System.Drawing.Color.FromName(sval)
+                End If
+            Catch ex As System.Exception
+            End Try
+        End With
 
         Try
             ' The stored value is a percentage, so 80 becomes 0.8. Val reads only the leading
